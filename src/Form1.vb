@@ -85,6 +85,9 @@ Public Class Form1
 
                             ' Recursively download files and folders in this folder
                             DownloadFtpDirectory(top_folder & "/" & name, server_path, pathToCreate)
+                            ' The subfolder set the bar to its own entry count; this folder's
+                            ' loop goes on against its own.
+                            ProgressBar_FolderFiles.Maximum = lines.Count
 
                         Else
 
@@ -307,7 +310,7 @@ download_file:
             Button1.Focus()
             ' Runs synchronously. The handler returns only when the whole sync and its summary box
             ' are done.
-            GetFTPDiectories("Music", "ftp://ftp.mediahost.example/public_html/", My.Settings.audio_folder)
+            GetFTPDiectories("Music", My.Settings.ftp_server, My.Settings.audio_folder)
 
         ElseIf (SyncStart.Text = "Cancel Sync") Then
             keep_running = False
