@@ -517,7 +517,7 @@ download_file:
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
             ' Open local folder
             If (Directory.Exists(My.Settings.audio_folder)) Then
-                System.Diagnostics.Process.Start(My.Settings.audio_folder)
+                System.Diagnostics.Process.Start("explorer.exe", """" & My.Settings.audio_folder & """")
             Else
                 ' Set folder
                 Dim FolderDialog As New FolderBrowserDialog
@@ -528,7 +528,7 @@ download_file:
                     ' Saving persists the choice across runs.
                     My.Settings.Save()
                     Label3.Text = My.Settings.audio_folder
-                    System.Diagnostics.Process.Start(My.Settings.audio_folder)
+                    System.Diagnostics.Process.Start("explorer.exe", """" & My.Settings.audio_folder & """")
                 End If
 
             End If
