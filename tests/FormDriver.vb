@@ -10,6 +10,9 @@ Friend Module FormDriver
         End Get
     End Property
 
+    ' One generator, so files written in the same tick still differ.
+    Private ReadOnly random As New Random()
+
     Friend ReadOnly ServerMusic As String = Path.Combine(Environment.GetEnvironmentVariable("FTP_ROOT"), "public_html", "Music")
 
     Friend Function ShownForm(ByVal audioFolder As String) As Global.MediaSync.Form1
@@ -39,7 +42,7 @@ Friend Module FormDriver
         Dim file As String = Path.Combine(folder, name)
         Directory.CreateDirectory(Path.GetDirectoryName(file))
         Dim bytes(size - 1) As Byte
-        Call New Random().NextBytes(bytes)
+        random.NextBytes(bytes)
         System.IO.File.WriteAllBytes(file, bytes)
         Return file
     End Function
