@@ -443,7 +443,12 @@ download_file:
             End If
 
         Catch ex As Exception
-
+            ' An error that reaches here, such as a failed listing, ends the run before pruning.
+            SyncStart.Enabled = True
+            SyncStart.Text = "Start Sync"
+            syncstatus.Text = ""
+            Button1.Enabled = True
+            MsgBox("Sync Failed!" & vbNewLine & vbNewLine & ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Title:="Media Sync")
         End Try
     End Sub
     ''' <summary>

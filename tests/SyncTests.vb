@@ -69,6 +69,17 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Public Sub FailedSyncIsReportedAndCanBeStartedAgain()
+        EmptyServer()
+        Directory.Delete(ServerMusic)
+        Using form = ShownForm(NewFolder())
+            Assert.StartsWith("Sync Failed!" & vbNewLine & vbNewLine, Sync(form).Single())
+            Assert.Equal("Start Sync", form.SyncStart.Text)
+            Assert.True(form.SyncStart.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SyncDoesNotStartWithoutLocalFolderOrConnection()
         Using form = ShownForm("")
             Assert.Equal({"Invalid local audio folder, press the Open / Change button to select or create a folder!"}, Sync(form))
