@@ -83,6 +83,11 @@ Public Class Form1
                                 System.IO.Directory.CreateDirectory(pathToCreate)
                             End If
 
+                            ' Only the top folder's subfolders were counted beforehand, so each
+                            ' deeper one found raises the folders bar's Maximum.
+                            If top_folder.Contains("/") Then
+                                ProgressBar_Folders.Maximum = ProgressBar_Folders.Maximum + 1
+                            End If
                             ' Recursively download files and folders in this folder
                             DownloadFtpDirectory(top_folder & "/" & name, server_path, pathToCreate)
                             ' The subfolder set the bar to its own entry count; this folder's
@@ -379,9 +384,10 @@ download_file:
                     End If
                 End If
             Next
-            ' Only first-level server folders are counted. The +1 covers the top folder itself,
-            ' which DownloadFtpDirectory counts on entry. Example: 3 subfolders give Maximum 4,
-            ' and the first call sets the bar to 1.
+            ' Only first-level server folders are counted here; DownloadFtpDirectory adds deeper
+            ' ones as it finds them. The +1 covers the top folder itself, which
+            ' DownloadFtpDirectory counts on entry. Example: 3 subfolders give Maximum 4, and the
+            ' first call sets the bar to 1.
             ProgressBar_Folders.Maximum = ftp_dir_count + 1
             ' Reset so the counter now tracks folders visited rather than folders listed.
             ftp_dir_count = 0

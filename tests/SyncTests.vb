@@ -15,7 +15,7 @@ Public Class SyncTests
     <Fact>
     Public Sub StartSyncMirrorsTheServerFolder()
         EmptyServer()
-        WriteFile(ServerMusic, "Jazz/c d.mp3", 30000)
+        WriteFile(ServerMusic, "Jazz/Live/c d.mp3", 30000)
         WriteFile(ServerMusic, "Rock/b.mp3", 5000)
         WriteFile(ServerMusic, "a.mp3", 700)
         Dim local As String = NewFolder()
@@ -24,7 +24,7 @@ Public Class SyncTests
         Using form = ShownForm(local)
             Assert.Equal(Summary("3 new files downloaded."), Sync(form))
         End Using
-        For Each name In {"Jazz/c d.mp3", "Rock/b.mp3", "a.mp3"}
+        For Each name In {"Jazz/Live/c d.mp3", "Rock/b.mp3", "a.mp3"}
             Assert.Equal(File.ReadAllBytes(Path.Combine(ServerMusic, name)), File.ReadAllBytes(Path.Combine(local, name)))
         Next
         Assert.False(File.Exists(Path.Combine(local, "stale.mp3")))
