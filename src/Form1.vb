@@ -199,7 +199,7 @@ download_file:
 
 
                                                 Dim responseread As Integer
-                                                Dim temp_value As Integer
+                                                Dim temp_value As Long
                                                 Do
                                                     responseread = responseStream.Read(line_buffer, 0, line_buffer.Length)
                                                     If responseread > 0 Then
