@@ -154,6 +154,7 @@ download_file:
 
                                     Dim sizeResponse As FtpWebResponse = DirectCast(download_req2.GetResponse(), FtpWebResponse)
                                     filesize = sizeResponse.ContentLength
+                                    sizeResponse.Close()
                                     ' ProgressBar.Maximum is an Integer, so sizes from
                                     ' Int32.MaxValue up are tracked in units of 100 bytes.
                                     ' Example: 5,000,000,000 bytes gives Maximum 50,000,000.
