@@ -316,13 +316,13 @@ download_file:
             Button1.Focus()
             ' Runs synchronously. The handler returns only when the whole sync and its summary box
             ' are done.
-            GetFTPDiectories("Music", My.Settings.ftp_server, My.Settings.audio_folder)
+            GetFTPDirectories("Music", My.Settings.ftp_server, My.Settings.audio_folder)
 
         ElseIf (SyncStart.Text = "Cancel Sync") Then
             keep_running = False
             System.Windows.Forms.Application.DoEvents()
 
-            ' The button stays disabled until GetFTPDiectories unwinds and re-enables it, so no
+            ' The button stays disabled until GetFTPDirectories unwinds and re-enables it, so no
             ' second sync can start while the first is stopping.
             SyncStart.Enabled = False
 
@@ -349,7 +349,7 @@ download_file:
         End If
         pb.Value = value
     End Sub
-    Public Sub GetFTPDiectories(ByVal top_folder As String, ByVal server_path As String, ByVal localPath As String)
+    Public Sub GetFTPDirectories(ByVal top_folder As String, ByVal server_path As String, ByVal localPath As String)
         syncstatus.Text = "Reading Server Folders"
         System.Windows.Forms.Application.DoEvents()
         SetProgressNoAnimation(ProgressBar_Folders, 0)
@@ -376,8 +376,8 @@ download_file:
             For Each count As String In counts
                 Dim tokens As String() = count.Split(New Char() {" "c}, 9, StringSplitOptions.RemoveEmptyEntries)
                 Dim name As String = tokens(8)
-                Dim permissons As String = tokens(0)
-                If (permissons(0) = "d") Then
+                Dim permissions As String = tokens(0)
+                If (permissions(0) = "d") Then
                     If Not name.Equals(".") Then
                         If Not name.Equals("..") Then
                             ftp_dir_count = ftp_dir_count + 1
