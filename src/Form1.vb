@@ -20,7 +20,7 @@ Public Class Form1
     Dim ftp_dir_count As Integer = 0
     Dim exist_so_not_downloaded_count As Integer = 0
     Public Sub DownloadFtpDirectory(ByVal top_folder As String, ByVal server_path As String, ByVal localPath As String)
-        Dim download_count As Integer = 0
+        Dim entry_count As Integer = 0
         ftp_dir_count = ftp_dir_count + 1
         ProgressBar_Folders.Text = top_folder
         SetProgressNoAnimation(ProgressBar_Folders, ftp_dir_count)
@@ -41,13 +41,13 @@ Public Class Form1
             End Using
             ' The count includes the "." and ".." lines, which are stepped over but not processed.
             ProgressBar_FolderFiles.Maximum = lines.Count
-            download_count = 0
+            entry_count = 0
             For Each line As String In lines
                 If Not keep_running Then
                     Exit For
                 End If
-                download_count = download_count + 1
-                SetProgressNoAnimation(ProgressBar_FolderFiles, download_count)
+                entry_count = entry_count + 1
+                SetProgressNoAnimation(ProgressBar_FolderFiles, entry_count)
                 ' Splitting into at most 9 fields keeps spaces inside the name, which is the ninth
                 ' field of a Unix-style listing line. A line with fewer than nine fields makes
                 ' tokens(8) throw.
@@ -146,13 +146,13 @@ download_file:
                                 '-----------------------
                                 ' this section downloads file
                                 Dim file_too_large As Boolean = False
-                                Dim download_req2 As FtpWebRequest = DirectCast(WebRequest.Create(dirstring), FtpWebRequest)
-                                download_req2.Credentials = credentials
-                                download_req2.Method = WebRequestMethods.Ftp.GetFileSize
+                                Dim size_req As FtpWebRequest = DirectCast(WebRequest.Create(dirstring), FtpWebRequest)
+                                size_req.Credentials = credentials
+                                size_req.Method = WebRequestMethods.Ftp.GetFileSize
                                 Dim filesize As Long
                                 Try
 
-                                    Dim sizeResponse As FtpWebResponse = DirectCast(download_req2.GetResponse(), FtpWebResponse)
+                                    Dim sizeResponse As FtpWebResponse = DirectCast(size_req.GetResponse(), FtpWebResponse)
                                     filesize = sizeResponse.ContentLength
                                     sizeResponse.Close()
                                     ' ProgressBar.Maximum is an Integer, so sizes from
@@ -196,19 +196,19 @@ download_file:
                                             Using fileStream As Stream = File.Create(pathToCreate)
                                                 ' VB array bounds are upper indexes, so this buffer
                                                 ' holds 10240 bytes.
-                                                Dim line_buffer(10239) As Byte
+                                                Dim buffer(10239) As Byte
 
 
                                                 Dim responseread As Integer
                                                 Dim temp_value As Long
                                                 Do
-                                                    responseread = responseStream.Read(line_buffer, 0, line_buffer.Length)
+                                                    responseread = responseStream.Read(buffer, 0, buffer.Length)
                                                     If responseread > 0 Then
-                                                        fileStream.Write(line_buffer, 0, responseread)
+                                                        fileStream.Write(buffer, 0, responseread)
                                                         ' Adding a whole buffer to the position can exceed
                                                         ' Maximum, so the value is clamped below before it
                                                         ' is shown.
-                                                        temp_value = fileStream.Position + line_buffer.Length
+                                                        temp_value = fileStream.Position + buffer.Length
                                                         If (file_too_large = True) Then
                                                             temp_value = temp_value / 100
                                                         End If
@@ -398,8 +398,8 @@ download_file:
             ' reached yet.
             If keep_running = True Then
                 ' keep_running get set to false by cancel
-                Dim zeFiles() As String = Directory.GetFiles(localPath, "*.*", SearchOption.AllDirectories)
-                For Each sFile As String In zeFiles
+                Dim local_files() As String = Directory.GetFiles(localPath, "*.*", SearchOption.AllDirectories)
+                For Each sFile As String In local_files
                     If Not server_files.Contains(Path.GetFileName(sFile)) Then
                         Try
                             File.Delete(sFile)
@@ -411,8 +411,8 @@ download_file:
                 ' Files are pruned before folders. Directory.Delete is recursive, so when a parent
                 ' is removed first, the later entries for its children throw. The empty catch
                 ' swallows that, and those children are not counted.
-                Dim zeFolders() As String = Directory.GetDirectories(localPath, "*.*", SearchOption.AllDirectories)
-                For Each sfold As String In zeFolders
+                Dim local_folders() As String = Directory.GetDirectories(localPath, "*.*", SearchOption.AllDirectories)
+                For Each sfold As String In local_folders
                     If Not server_folders.Contains(sfold) Then
                         Try
                             Directory.Delete(sfold, True)
@@ -431,11 +431,11 @@ download_file:
             Button1.Enabled = True
             System.Windows.Forms.Application.DoEvents()
 
-            Dim isare As String = "Sync Completed!"
+            Dim sync_result As String = "Sync Completed!"
             If (keep_running = True) Then
-                isare = "Sync Completed!"
+                sync_result = "Sync Completed!"
             Else
-                isare = "Sync Cancelled!"
+                sync_result = "Sync Cancelled!"
             End If
             Dim filefiles As String = "files"
             If (number_of_updated_files = 1) Then
@@ -444,9 +444,9 @@ download_file:
                 filefiles = "files"
             End If
             If (exist_so_not_downloaded_count = 0) Then
-                MsgBox(isare & vbNewLine & vbNewLine & number_of_updated_files & " new " & filefiles & " downloaded.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Title:="Media Sync")
+                MsgBox(sync_result & vbNewLine & vbNewLine & number_of_updated_files & " new " & filefiles & " downloaded.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Title:="Media Sync")
             Else
-                MsgBox(isare & vbNewLine & vbNewLine & number_of_updated_files & " new " & filefiles & " downloaded and " & exist_so_not_downloaded_count & " already present.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Title:="Media Sync")
+                MsgBox(sync_result & vbNewLine & vbNewLine & number_of_updated_files & " new " & filefiles & " downloaded and " & exist_so_not_downloaded_count & " already present.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, Title:="Media Sync")
             End If
 
         Catch ex As Exception
