@@ -158,8 +158,8 @@ download_file:
                                     ' ProgressBar.Maximum is an Integer, so sizes from
                                     ' Int32.MaxValue up are tracked in units of 100 bytes.
                                     ' Example: 5,000,000,000 bytes gives Maximum 50,000,000.
-                                    If (filesize >= 2147483647) Then
-                                        ' if filesize larger than 2147483647 there is a problem with progress bars
+                                    If (filesize >= Integer.MaxValue) Then
+                                        ' if filesize larger than Integer.MaxValue there is a problem with progress bars
                                         file_too_large = True
                                         ProgressBar_FileBytes.Maximum = filesize / 100
                                     Else
